@@ -1,0 +1,3 @@
+Module GlobalVars
+    Public UUID As String
+End Module
