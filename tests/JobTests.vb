@@ -32,6 +32,7 @@ Public Class JobTests
         Dim deadline = Now.AddSeconds(10)
         Do Until done() OrElse Now > deadline
             Application.DoEvents()
+            Threading.Thread.Sleep(10)
         Loop
         Assert.True(done())
     End Sub
