@@ -56,7 +56,7 @@ Public Class init
             ' The window is created by type name, ProductName + "." + DeviceName, so the detected
             ' name must match a form class in this assembly.
             Reflection.Assembly.GetExecutingAssembly().CreateInstance(ProductName + "." + DeviceName).show()
-        Catch ex As Exception
+        Catch ex As Exception When Not ComConn.IsOpen
             Dim post As JsonPost = New JsonPost()
             post.postData("COM port busy")
             MsgBox("kopio jest podłączone, ale port jest zajęty przez inną aplikację. Spróbuj zamknąć tę aplikację i ponownie uruchomić kopio controller.", vbCritical, "Błąd w połączeniu")

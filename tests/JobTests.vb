@@ -46,6 +46,23 @@ Public Class JobTests
         Return Application.OpenForms.Cast(Of Form).Any(Function(form) form.GetType().FullName = "kopio.ASI178MM")
     End Function
 
+    ' Mono drops what an Async Sub throws to the window's thread; this keeps it for the test to see.
+    Class FailureRecorder
+        Inherits Threading.SynchronizationContext
+        ReadOnly window As New WindowsFormsSynchronizationContext()
+        Public Failure As Exception
+
+        Public Overrides Sub Post(callback As Threading.SendOrPostCallback, state As Object)
+            window.Post(Sub()
+                            Try
+                                callback(state)
+                            Catch ex As Exception
+                                Failure = ex
+                            End Try
+                        End Sub, Nothing)
+        End Sub
+    End Class
+
     Public Sub Dispose() Implements IDisposable.Dispose
         OnUiThread(Sub()
             For Each form In Application.OpenForms.Cast(Of Form).ToList()
@@ -107,6 +124,22 @@ Public Class JobTests
             Window().Show()
             Assert.False(Window().Timer1.Enabled)
             Pump(Function() DeviceWindowOpen() AndAlso File.ReadAllText("device.log").Contains("CLOSE"))
+        End Sub)
+    End Sub
+
+    <Fact>
+    Sub ConnectToCameraWithoutWindowShowsTheCauseNotBusyPort()
+        OnUiThread(Sub()
+            PlugDevice()
+            File.WriteAllText("rules.txt", File.ReadAllText("wmi.txt").Replace("ASI178MM", "ASI120MC"))
+            Environment.SetEnvironmentVariable("WMI_STANDIN", "rules.txt")
+            Dim context As New FailureRecorder()
+            Threading.SynchronizationContext.SetSynchronizationContext(context)
+            WindowsFormsSynchronizationContext.AutoInstall = False
+            Window().Show()
+            Pump(Function() context.Failure IsNot Nothing)
+            WindowsFormsSynchronizationContext.AutoInstall = True
+            Assert.IsType(Of NullReferenceException)(context.Failure)
         End Sub)
     End Sub
 
