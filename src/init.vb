@@ -12,22 +12,22 @@ Public Class init
     Public ComConn As SerialPort = New SerialPort()
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-        Dim ZWOCamPath As String = deviceController.DetectDevice()
+        Dim deviceName As String = deviceController.DetectDevice()
         ' The hint appears only from the first retry on.
         deviceNotFoundLabel.Visible = True
-        If ZWOCamPath IsNot "not found" Then
+        If deviceName IsNot "not found" Then
             Dim post As JsonPost = New JsonPost()
             post.postData("Init timer not found")
-            ConnectDevice(ZWOCamPath)
+            ConnectDevice(deviceName)
         End If
     End Sub
 
     Private Sub init_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         GlobalVars.UUID = Guid.NewGuid.ToString()
-        Dim ZWOCamPath As String = deviceController.DetectDevice()
-        If ZWOCamPath IsNot "not found" Then
-            ConnectDevice(ZWOCamPath)
+        Dim deviceName As String = deviceController.DetectDevice()
+        If deviceName IsNot "not found" Then
+            ConnectDevice(deviceName)
         Else
             Dim post As JsonPost = New JsonPost()
             post.postData("Init not found")
