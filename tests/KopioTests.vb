@@ -1,7 +1,7 @@
 Imports System.IO
 Imports kopio
 
-Public Class JobTests
+Public Class KopioTests
     Implements IDisposable
 
     ' The device stand-in, started once: it links COM3 here and writes its table to wmi.txt.
